@@ -32,7 +32,6 @@ Namespace My.Resources
         End Property
 
         '''<summary>
-        '''  現在のスレッドの CurrentUICulture プロパティをすべてについてオーバーライドします
         '''  現在のスレッドの CurrentUICulture プロパティをすべてについてオーバーライドします。
         '''</summary>
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _

@@ -68,7 +68,6 @@ Public Class DropFileList
         Dim cnt As Integer = 0
         Dim i As Integer
 
-        cnt = 0
         If (ListBox1.Items.Count > 0) Then
             For i = 0 To ListBox1.Items.Count - 1
                 If (blnSelect) Then
